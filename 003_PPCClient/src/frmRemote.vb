@@ -57,7 +57,7 @@ Public Class frmRemote
                     Dim s As String = mis.GetImage(currentSong.ContentID)
                     ' A malformed base64 string throws here and is reported as a network error.
                     Dim b As Byte() = Convert.FromBase64String(s)
-                    img = New Bitmap(New MemoryStream(b))
+                    img = CType(Image.FromStream(New MemoryStream(b)), Bitmap)
                     pbAlbum.Image = img
                 End If
             End If
