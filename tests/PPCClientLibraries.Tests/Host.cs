@@ -1,0 +1,39 @@
+using System;
+using System.IO;
+using System.Threading;
+using System.Windows.Forms;
+using AxMicrosoft.MediaPlayer.Interop;
+
+// One host serves the whole test process: port 9000 can be taken once. The tests share its
+// player, so they run one at a time.
+[assembly: Xunit.CollectionBehavior(DisableTestParallelization = true)]
+
+static class Host {
+    // The real Form1, shown on a UI thread of its own so that its OnLoad sets the player and the
+    // remoting up; the player reads the test catalog.
+    static readonly NMCSHost.Form1 Form = Start();
+
+    static NMCSHost.Form1 Start() {
+        Environment.SetEnvironmentVariable("WMP_LIBRARY", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "catalog.tsv"));
+        NMCSHost.Form1 form = null;
+        ManualResetEvent shown = new ManualResetEvent(false);
+        Thread ui = new Thread(() => {
+            form = new NMCSHost.Form1();
+            form.Shown += (sender, e) => shown.Set();
+            Application.Run(form);
+        });
+        ui.IsBackground = true;
+        ui.SetApartmentState(ApartmentState.STA);
+        ui.Start();
+        shown.WaitOne();
+        return form;
+    }
+
+    public static AxWindowsMediaPlayer Player {
+        get { return Form == null ? null : NMCSHost.SharedMediaPlayer.Player; }
+    }
+
+    public static string Title() {
+        return Player.currentMedia.getItemInfo("Title");
+    }
+}
