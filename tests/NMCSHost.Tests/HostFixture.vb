@@ -10,6 +10,7 @@ Public Class HostFixture
     Public Shared ReadOnly Host As NMCSHost.Form1 = Start()
 
     Private Shared Function Start() As NMCSHost.Form1
+        OpenDisplay()
         Environment.SetEnvironmentVariable("WMP_LIBRARY", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "catalog.tsv"))
         Dim form As NMCSHost.Form1 = Nothing
         Dim shown As New ManualResetEvent(False)
@@ -21,9 +22,23 @@ Public Class HostFixture
         ui.IsBackground = True
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        shown.WaitOne()
+        If Not shown.WaitOne(60000) Then Throw New TimeoutException("The host did not start")
         Return form
     End Function
+
+    ' WinForms opens the X display once a process, and here a connection is refused now and then;
+    ' opening it first, with retries, keeps one refusal from failing the whole run.
+    Private Shared Sub OpenDisplay()
+        Dim x11 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11")
+        For tries As Integer = 1 To 20
+            Try
+                x11.GetMethod("GetInstance", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(Nothing, Nothing)
+                Return
+            Catch ex As Reflection.TargetInvocationException
+                Thread.Sleep(250)
+            End Try
+        Next
+    End Sub
 
     Public Shared ReadOnly Property Player() As AxMicrosoft.MediaPlayer.Interop.AxWindowsMediaPlayer
         Get

@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 using AxMicrosoft.MediaPlayer.Interop;
@@ -14,6 +15,7 @@ static class Host {
     static readonly NMCSHost.Form1 Form = Start();
 
     static NMCSHost.Form1 Start() {
+        OpenDisplay();
         Environment.SetEnvironmentVariable("WMP_LIBRARY", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "catalog.tsv"));
         NMCSHost.Form1 form = null;
         ManualResetEvent shown = new ManualResetEvent(false);
@@ -25,8 +27,22 @@ static class Host {
         ui.IsBackground = true;
         ui.SetApartmentState(ApartmentState.STA);
         ui.Start();
-        shown.WaitOne();
+        if (!shown.WaitOne(60000)) throw new TimeoutException("The host did not start");
         return form;
+    }
+
+    // WinForms opens the X display once a process, and here a connection is refused now and then;
+    // opening it first, with retries, keeps one refusal from failing the whole run.
+    static void OpenDisplay() {
+        Type x11 = typeof(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11");
+        for (int tries = 1; tries <= 20; tries++) {
+            try {
+                x11.GetMethod("GetInstance", BindingFlags.Static | BindingFlags.NonPublic | BindingFlags.Public).Invoke(null, null);
+                return;
+            } catch (TargetInvocationException) {
+                Thread.Sleep(250);
+            }
+        }
     }
 
     public static AxWindowsMediaPlayer Player {
