@@ -26,8 +26,8 @@ Public Class HostFixture
         Return form
     End Function
 
-    ' WinForms opens the X display once a process, and here a connection is refused now and then;
-    ' opening it first, with retries, keeps one refusal from failing the whole run.
+    ' WinForms opens the X display once a process, and here that failed now and then when the
+    ' host's UI thread opened it; opening it first, on this thread and with retries, keeps it open.
     Private Shared Sub OpenDisplay()
         Dim x11 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11")
         For tries As Integer = 1 To 20

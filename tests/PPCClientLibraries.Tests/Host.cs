@@ -31,8 +31,8 @@ static class Host {
         return form;
     }
 
-    // WinForms opens the X display once a process, and here a connection is refused now and then;
-    // opening it first, with retries, keeps one refusal from failing the whole run.
+    // WinForms opens the X display once a process, and here that failed now and then when the
+    // host's UI thread opened it; opening it first, on this thread and with retries, keeps it open.
     static void OpenDisplay() {
         Type x11 = typeof(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11");
         for (int tries = 1; tries <= 20; tries++) {
