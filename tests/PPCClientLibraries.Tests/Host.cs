@@ -12,15 +12,12 @@ using AxMicrosoft.MediaPlayer.Interop;
 static class Host {
     // The real Form1, shown on a UI thread of its own so that its OnLoad sets the player and the
     // remoting up; the player reads the test catalog.
-    static readonly NMCSHost.Form1 Form = Start();
-
-    static NMCSHost.Form1 Start() {
+    static Host() {
         OpenDisplay();
         Environment.SetEnvironmentVariable("WMP_LIBRARY", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Library", "catalog.tsv"));
-        NMCSHost.Form1 form = null;
         ManualResetEvent shown = new ManualResetEvent(false);
         Thread ui = new Thread(() => {
-            form = new NMCSHost.Form1();
+            NMCSHost.Form1 form = new NMCSHost.Form1();
             form.Shown += (sender, e) => shown.Set();
             Application.Run(form);
         });
@@ -28,7 +25,6 @@ static class Host {
         ui.SetApartmentState(ApartmentState.STA);
         ui.Start();
         if (!shown.WaitOne(60000)) throw new TimeoutException("The host did not start");
-        return form;
     }
 
     // WinForms opens the X display once a process, and here that failed now and then when the
@@ -46,7 +42,7 @@ static class Host {
     }
 
     public static AxWindowsMediaPlayer Player {
-        get { return Form == null ? null : NMCSHost.SharedMediaPlayer.Player; }
+        get { return NMCSHost.SharedMediaPlayer.Player; }
     }
 
     public static string Title() {
