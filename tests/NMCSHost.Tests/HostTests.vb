@@ -21,7 +21,7 @@ Public Class HostTests
 
     <Fact>
     Public Sub NavigationCommandsReachThePlayer()
-        items.PlayAlbum("First")
+        items.PlayArtist("Alpha")
         nav.MoveNext()
         Assert.Equal("Two", HostFixture.Title())
         nav.MovePrevious()
@@ -57,16 +57,21 @@ Public Class HostTests
 
     <Fact>
     Public Sub PlayItemsPlayTheirTracks()
+        ' Each starts a stopped player
         nav.StopPlayer()
         items.PlayItem("{00000000-0000-0000-0000-000000000021}")
         Assert.Equal("Three", HostFixture.Title())
         Assert.Equal("Playing", HostFixture.Player.playState)
+        nav.StopPlayer()
         items.PlayAlbum("First")
         Assert.Equal(2, HostFixture.Player.currentPlaylist.count)
         Assert.Equal("One", HostFixture.Title())
+        Assert.Equal("Playing", HostFixture.Player.playState)
+        nav.StopPlayer()
         items.PlayArtist("Alpha")
         Assert.Equal(3, HostFixture.Player.currentPlaylist.count)
         Assert.Equal("Alpha", HostFixture.Player.currentMedia.getItemInfo("Author"))
+        Assert.Equal("Playing", HostFixture.Player.playState)
     End Sub
 
     <Fact>

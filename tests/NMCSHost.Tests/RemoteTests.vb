@@ -56,7 +56,7 @@ Public Class RemoteTests
 
     <Fact>
     Public Sub TransportButtonsActOnTheHost()
-        items.PlayAlbum("First")
+        items.PlayArtist("Alpha")
         WithRemote(Sub(remote)
                        remote.btnNext.PerformClick()
                        Assert.Equal("Two", HostFixture.Title())

@@ -7,7 +7,7 @@ public class NavigationLibraryTests {
     readonly NavigationalControlsService nav = new NavigationalControlsService();
 
     public NavigationLibraryTests() {
-        Host.Player.currentPlaylist = Host.Player.mediaCollection.getByAlbum("First");
+        Host.Player.currentPlaylist = Host.Player.mediaCollection.getByAuthor("Alpha");
     }
 
     [Fact]
