@@ -9,6 +9,7 @@ Public Class frmRemote
 
     Private nav As New NavigationalControlsService
     Private info As New MediaInformationService
+    Private shownContentID As String
 
     Public Shared Sub Main()
         System.Windows.Forms.Application.Run(New frmRemote)
@@ -47,11 +48,14 @@ Public Class frmRemote
             ' base64 later in this block shows it again through the Catch.
             pbNetworkError.Visible = False
             If Not currentSong Is Nothing Then
-                ' Only a change of title triggers a refresh of artist and album art, so a new song
-                ' with the same title keeps the old artist and image.
-                If (Not lblCurrentSong.Text = currentSong.Title) Then
+                ' A change of song, told by its content ID, refreshes title, artist and album art;
+                ' the old art is cleared first, so a failed fetch leaves no stale image.
+                If (Not shownContentID = currentSong.ContentID) Then
+                    shownContentID = currentSong.ContentID
                     lblCurrentSong.Text = currentSong.Title
                     lblCurrentArtist.Text = currentSong.Authors
+                    If Not pbAlbum.Image Is Nothing Then pbAlbum.Image.Dispose()
+                    pbAlbum.Image = Nothing
 
                     Dim img As Bitmap
                     Dim s As String = mis.GetImage(currentSong.ContentID)
@@ -149,47 +153,59 @@ Public Class frmRemote
     Private Sub mediaLibraryTree_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles mediaLibraryTree.AfterSelect
         ' Root nodes are artists; their albums are fetched on first selection only, and Nothing or
         ' empty names are skipped.
-        If (e.Node.Parent Is Nothing) Then
-            If (e.Node.Nodes.Count() = 0) Then
-                For Each s As String In info.GetAlbumsByArtist(e.Node.Text)
-                    If Not s Is Nothing Then
-                        If Not s = String.Empty Then
-                            Dim newNode As TreeNode = e.Node.Nodes.Add(s)
-                            ' Image 0 marks albums and image 1 marks artists.
-                            newNode.SelectedImageIndex = 0
-                            newNode.ImageIndex = 0
+        Try
+            If (e.Node.Parent Is Nothing) Then
+                If (e.Node.Nodes.Count() = 0) Then
+                    For Each s As String In info.GetAlbumsByArtist(e.Node.Text)
+                        If Not s Is Nothing Then
+                            If Not s = String.Empty Then
+                                Dim newNode As TreeNode = e.Node.Nodes.Add(s)
+                                ' Image 0 marks albums and image 1 marks artists.
+                                newNode.SelectedImageIndex = 0
+                                newNode.ImageIndex = 0
+                            End If
                         End If
-                    End If
-                Next
-                e.Node.Expand()
+                    Next
+                    e.Node.Expand()
+                End If
             End If
-        End If
+        Catch ex As Exception
+            NetworkError()
+        End Try
     End Sub
 
     Private Sub LoadMediaInfo()
-        With mediaLibraryTree
-            .Nodes.Clear()
-            For Each s As String In info.GetAuthors()
-                Dim newNode As TreeNode = .Nodes.Add(s)
-                newNode.SelectedImageIndex = 1
-                newNode.ImageIndex = 1
-            Next
-        End With
+        Try
+            With mediaLibraryTree
+                .Nodes.Clear()
+                For Each s As String In info.GetAuthors()
+                    Dim newNode As TreeNode = .Nodes.Add(s)
+                    newNode.SelectedImageIndex = 1
+                    newNode.ImageIndex = 1
+                Next
+            End With
+        Catch ex As Exception
+            NetworkError()
+        End Try
 
     End Sub
 
     Private Sub mnuPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlay.Click
-        If Not mediaLibraryTree.SelectedNode() Is Nothing Then
-            Dim pi As PlayItemsService
-            Dim n As TreeNode = mediaLibraryTree.SelectedNode
-            pi = New PlayItemsService
-            ' A root node is an artist; any child node is an album, sent by its title alone.
-            If (n.Parent Is Nothing) Then
-                pi.PlayArtist(n.Text)
-            Else
-                pi.PlayAlbum(n.Text)
+        Try
+            If Not mediaLibraryTree.SelectedNode() Is Nothing Then
+                Dim pi As PlayItemsService
+                Dim n As TreeNode = mediaLibraryTree.SelectedNode
+                pi = New PlayItemsService
+                ' A root node is an artist; any child node is an album, sent by its title alone.
+                If (n.Parent Is Nothing) Then
+                    pi.PlayArtist(n.Text)
+                Else
+                    pi.PlayAlbum(n.Text)
+                End If
+                UpdateNowPlaying()
             End If
-            UpdateNowPlaying()
-        End If
+        Catch ex As Exception
+            NetworkError()
+        End Try
     End Sub
 End Class

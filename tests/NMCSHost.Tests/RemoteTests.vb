@@ -44,13 +44,29 @@ Public Class RemoteTests
     Public Sub ErrorIconShowsWhenTheHostCannotBeReached()
         Dim channel As IChannelReceiver = CType(ChannelServices.GetChannel("http"), IChannelReceiver)
         WithRemote(Sub(remote)
-                       channel.StopListening(Nothing)
-                       Try
-                           remote.btnPlay.PerformClick()
-                       Finally
-                           channel.StartListening(Nothing)
-                       End Try
-                       Assert.True(remote.pbNetworkError.Visible)
+                       Dim unreachable As Action(Of Action) = Sub(use)
+                                                                  remote.pbNetworkError.Visible = False
+                                                                  channel.StopListening(Nothing)
+                                                                  Try
+                                                                      use()
+                                                                  Finally
+                                                                      channel.StartListening(Nothing)
+                                                                  End Try
+                                                                  remote.remoteTab.SelectedIndex = 0
+                                                                  Assert.True(remote.pbNetworkError.Visible)
+                                                              End Sub
+                       unreachable(Sub() remote.btnPlay.PerformClick())
+                       ' The Media Library's tab, artist and Play menu show it too, on Now Playing
+                       unreachable(Sub() remote.remoteTab.SelectedIndex = 1)
+                       Dim artist As TreeNode = remote.mediaLibraryTree.Nodes.Add("Alpha")
+                       unreachable(Sub()
+                                       remote.remoteTab.SelectedIndex = 1
+                                       remote.mediaLibraryTree.SelectedNode = artist
+                                   End Sub)
+                       unreachable(Sub()
+                                       remote.remoteTab.SelectedIndex = 1
+                                       remote.mnuPlay.PerformClick()
+                                   End Sub)
                    End Sub)
     End Sub
 
