@@ -25,7 +25,7 @@ Public Class PlayItems
     Public Sub PlayItem(ByVal ContentID As String)
         Dim playlist As Microsoft.MediaPlayer.Interop.IWMPPlaylist, media As Microsoft.MediaPlayer.Interop.IWMPMedia
         playlist = SharedMediaPlayer.Player.mediaCollection.getByAttribute("WM/WMContentID", ContentID)
-        If playlist IsNot Nothing Then
+        If playlist IsNot Nothing AndAlso playlist.count > 0 Then
             media = playlist.Item(0)
             If media IsNot Nothing Then
                 SharedMediaPlayer.Player.currentMedia = SharedMediaPlayer.Player.newMedia(media.sourceURL)
@@ -107,7 +107,7 @@ Public Class MediaInformation
     Public Function GetAlbumsByArtist(ByVal ArtistName As String) As String()
         Dim retval As New System.Collections.ArrayList
         For Each track As Song In GetSongsByArtist(ArtistName)
-            If Not (retval.Contains(track.Album)) Then
+            If Not track Is Nothing AndAlso Not (retval.Contains(track.Album)) Then
                 retval.Add(track.Album)
             End If
         Next
@@ -159,8 +159,10 @@ Public Class MediaInformation
     End Function
 
     Public Function GetImage(ByVal ContentID As String) As String
-        Dim md As Microsoft.MediaPlayer.Interop.IWMPMedia
-        md = SharedMediaPlayer.Player.mediaCollection.getByAttribute("WM/WMContentID", ContentID).Item(0)
+        Dim md As Microsoft.MediaPlayer.Interop.IWMPMedia, pl As Microsoft.MediaPlayer.Interop.IWMPPlaylist
+        pl = SharedMediaPlayer.Player.mediaCollection.getByAttribute("WM/WMContentID", ContentID)
+        If pl.count = 0 Then Return String.Empty
+        md = pl.Item(0)
         'Added format as it will be displayed in a webpage
         Dim fn As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(md.sourceURL), String.Format("AlbumArt_{0}_Large.jpg", md.getItemInfo("WM/WMCollectionID")))
         If (System.IO.File.Exists(fn)) Then
@@ -169,6 +171,7 @@ Public Class MediaInformation
             Dim img As System.Drawing.Image
             img = New System.Drawing.Bitmap(fn)
             img.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
+            img.Dispose()
             retval = ms.ToArray()
             Return Convert.ToBase64String(retval)
         Else

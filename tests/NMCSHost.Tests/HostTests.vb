@@ -123,7 +123,7 @@ Public Class HostTests
     Public Sub ImageErrors()
         ' No art file beside the track gives an empty string
         Assert.Equal(String.Empty, info.GetImage("{00000000-0000-0000-0000-000000000021}"))
-        ' An unknown content ID comes back as a SOAP fault
-        Assert.Throws(Of System.Web.Services.Protocols.SoapException)(Function() info.GetImage("{00000000-0000-0000-0000-000000000099}"))
+        ' So does an unknown content ID
+        Assert.Equal(String.Empty, info.GetImage("{00000000-0000-0000-0000-000000000099}"))
     End Sub
 End Class
