@@ -166,14 +166,12 @@ Public Class MediaInformation
         'Added format as it will be displayed in a webpage
         Dim fn As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(md.sourceURL), String.Format("AlbumArt_{0}_Large.jpg", md.getItemInfo("WM/WMCollectionID")))
         If (System.IO.File.Exists(fn)) Then
-            Dim retval As Byte()
             Dim ms As New System.IO.MemoryStream
             Dim img As System.Drawing.Image
             img = New System.Drawing.Bitmap(fn)
             img.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
             img.Dispose()
-            retval = ms.ToArray()
-            Return Convert.ToBase64String(retval)
+            Return Convert.ToBase64String(ms.ToArray())
         Else
             Return String.Empty
         End If

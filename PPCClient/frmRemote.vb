@@ -41,9 +41,7 @@ Public Class frmRemote
         Try
             Dim currentSong As Song
             Dim mis As New MediaInformationService
-            Dim o As Object
-            o = mis.CurrentItem()
-            currentSong = CType(o, Song)
+            currentSong = mis.CurrentItem()
             ' The error icon is hidden once CurrentItem succeeds, but a failing GetImage or bad
             ' base64 later in this block shows it again through the Catch.
             pbNetworkError.Visible = False
@@ -57,12 +55,10 @@ Public Class frmRemote
                     If Not pbAlbum.Image Is Nothing Then pbAlbum.Image.Dispose()
                     pbAlbum.Image = Nothing
 
-                    Dim img As Bitmap
                     Dim s As String = mis.GetImage(currentSong.ContentID)
                     ' A malformed base64 string throws here and is reported as a network error.
                     Dim b As Byte() = Convert.FromBase64String(s)
-                    img = CType(Image.FromStream(New MemoryStream(b)), Bitmap)
-                    pbAlbum.Image = img
+                    pbAlbum.Image = Image.FromStream(New MemoryStream(b))
                 End If
             End If
         Catch ex As Exception
